@@ -43,4 +43,39 @@ Public Class frmRedim
         iOriginalWidth = CInt(txtLatime.Text)
         txtDimensiuneNoua.Text = CStr(iOriginalWidth) & " x " & CStr(iOriginalHight) & " pixeli"
     End Sub
+
+    ''' <summary>
+    ''' The pixel boxes count only in "Setare dimeniune" mode and the percent boxes, as a share of
+    ''' the original, only in percent mode. Text that is not a number leaves the new size as it was.
+    ''' </summary>
+    Private Sub txtLatime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If optDimensiune.Checked And IsNumeric(txtLatime.Text) Then SeteazaLatime(CInt(txtLatime.Text))
+    End Sub
+
+    Private Sub txtInaltime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If optDimensiune.Checked And IsNumeric(txtInaltime.Text) Then SeteazaInaltime(CInt(txtInaltime.Text))
+    End Sub
+
+    Private Sub txtLatime1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If optDimensiuneProcent.Checked And IsNumeric(txtLatime1.Text) Then SeteazaLatime(CInt(iOriginalWidth * CDbl(txtLatime1.Text) / 100))
+    End Sub
+
+    Private Sub txtInaltime1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If optDimensiuneProcent.Checked And IsNumeric(txtInaltime1.Text) Then SeteazaInaltime(CInt(iOriginalHight * CDbl(txtInaltime1.Text) / 100))
+    End Sub
+
+    ''' <summary>
+    ''' With "Pastreaza aspectul" the other side follows the original ratio.
+    ''' </summary>
+    Private Sub SeteazaLatime(ByVal latime As Integer)
+        iLatime = latime
+        If chkAspect.Checked Then iInaltime = CInt(latime * iOriginalHight / iOriginalWidth)
+        txtDimensiuneNoua.Text = CStr(iLatime) & " x " & CStr(iInaltime) & " pixeli"
+    End Sub
+
+    Private Sub SeteazaInaltime(ByVal inaltime As Integer)
+        iInaltime = inaltime
+        If chkAspect.Checked Then iLatime = CInt(inaltime * iOriginalWidth / iOriginalHight)
+        txtDimensiuneNoua.Text = CStr(iLatime) & " x " & CStr(iInaltime) & " pixeli"
+    End Sub
 End Class
