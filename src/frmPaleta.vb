@@ -131,7 +131,7 @@ Partial Public Class frmPaleta
             Else
                 ' Column 1 is expected to be the palette name; IDPaleta is filled in by
                 ' OnRowUpdated after the insert.
-                Dim dr As Object = dsPaleta.Tables("Paleta").NewRow()
+                Dim dr As DataRow = dsPaleta.Tables("Paleta").NewRow()
                 dr(1) = frmAddPaleta.txtPaleta.Text
                 dsPaleta.Tables("paleta").Rows.Add(dr)
                 daPaleta.Update(dsPaleta, "Paleta")
