@@ -443,7 +443,7 @@ Partial Public Class frmMain
 
         ' Use OpenFileDialog to get a file name.
         If OpenDialog.ShowDialog(Me) = DialogResult.OK Then
-            If OpenDialog.FilterIndex = 2 Then
+            If LCase(Path.GetExtension(OpenDialog.FileName)) = ".tla" Then
                 Dim tlaCodec As New TlaDecoder
                 tlaCodec.Password = "TLA_PASSWORD_PLACEHOLDER"
                 Dim inStream As New FileStream(OpenDialog.FileName, FileMode.Open)
@@ -1009,7 +1009,7 @@ Partial Public Class frmMain
             Me.ImageView.Undos.Redo()
             ' Mirror of Undo: after one Redo, keep redoing while the next entry is tagged
             ' "NoUndo", so the hidden reduction is reapplied with the step it belongs to.
-            While Me.ImageView.Undos.Item((Me.ImageView.Undos.Count - 1 - Me.ImageView.Undos.NumRedos)).Description = "NoUndo"
+            While Me.ImageView.Undos.NumRedos > 0 AndAlso Me.ImageView.Undos.Item(Me.ImageView.Undos.NumRedos - 1).Description = "NoUndo"
                 Me.ImageView.Undos.Redo()
             End While
 
