@@ -295,7 +295,7 @@ Partial Public Class frmMain
                 With pic
                     .Height = 16
                     .Width = 16
-                    .Image = Image.FromFile(Application.StartupPath + "\simb\" + CStr(j + 1) + ".bmp")
+                    .Image = Image.FromFile(Application.StartupPath + "/simb/" + CStr(j + 1) + ".bmp")
                     .SizeMode = PictureBoxSizeMode.StretchImage
                     .Location = New Point(0, j * 17)
                     .Name = "Pic" + CStr(j)
@@ -329,7 +329,7 @@ Partial Public Class frmMain
             ' The dragged symbol's index; picbox_DragDrop reads it when the drop lands on a
             ' colour.
             Pozitie = objPic.Tag
-            objPic.DoDragDrop(objPic.Image, DragDropEffects.Copy)
+            objPic.DoDragDrop(New DataObject(DataFormats.Bitmap, objPic.Image), DragDropEffects.Copy)
         Catch
             MessageBox.Show("Eroare copiere imagine!", "Hmmmnnnn...", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
@@ -695,7 +695,7 @@ Partial Public Class frmMain
             'planseta
             Dim sTotalPag As Object
             Dim sSimb() As Image
-            sTotalPag = Image.FromFile(Application.StartupPath + "\" + TipPagina)
+            sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
 
             g = Graphics.FromImage(sTotalPag)
 
@@ -710,7 +710,7 @@ Partial Public Class frmMain
             ' Symbol index n is drawn from file n + 1 .bmp, so all 256 files 1.bmp to 256.bmp must
             ' exist.
             For i = 1 To 256
-                sSimb(i - 1) = Image.FromFile(Application.StartupPath + "\simb\" + CStr(i) + ".bmp")
+                sSimb(i - 1) = Image.FromFile(Application.StartupPath + "/simb/" + CStr(i) + ".bmp")
             Next
 
             For k = 1 To NPO
@@ -761,14 +761,14 @@ Partial Public Class frmMain
 
                     ' Each page is saved and a fresh blank template is loaded, so the next page
                     ' does not draw over this one.
-                    sTotalPag.Save(Application.StartupPath + "\temp\p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
-                    sTotalPag = Image.FromFile(Application.StartupPath + "\" + TipPagina)
+                    sTotalPag.Save(Application.StartupPath + "/temp/p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
                     g = Graphics.FromImage(sTotalPag)
                 Next
             Next
 
             ' Legend pages always use the A4 portrait template, whatever the chart format.
-            sTotalPag = Image.FromFile(Application.StartupPath + "\a4.bmp")
+            sTotalPag = Image.FromFile(Application.StartupPath + "/a4.bmp")
             g = Graphics.FromImage(sTotalPag)
             g.DrawString("WWW.STITCHCHARTS.EXAMPLE        " + "Legenda pagina 1", fontBold, fontRenderBold, 20, 10)
             Dim linie, pp As Integer
@@ -783,13 +783,13 @@ Partial Public Class frmMain
                 g.DrawImage(sSimb(colors(1, j)), 20 + pp * 250, linie * 20 + 30)
                 brush = New SolidBrush(Color.FromArgb(colors(0, j)))
                 g.FillRectangle(brush, 50 + pp * 250, linie * 20 + 30, 30, 15)
-                g.DrawString(colors(2, j) & "P - " & DenumireCuloare(1, colors(1, j)) & " - " & DenumireCuloare(0, colors(1, j)), fontBold, fontRenderBold, 100 + pp * 250, linie * 20 + 30)
+                g.DrawString(colors(2, j) & "P - " & DenumireCuloare(1, j) & " - " & DenumireCuloare(0, j), fontBold, fontRenderBold, 100 + pp * 250, linie * 20 + 30)
                 linie = linie + 1
                 ' The page is closed after entries 40, 80, … 240 and after the last colour. The
                 ' blank page opened after the last save is never written.
                 If j = 40 Or j = 80 Or j = 120 Or j = 160 Or j = 200 Or j = 240 Or j = Me.ImageView.Image.CountColors - 1 Then
-                    sTotalPag.Save(Application.StartupPath + "\temp\l" + CStr(contor) + ".jpg", Imaging.ImageFormat.Jpeg)
-                    sTotalPag = Image.FromFile(Application.StartupPath + "\a4.bmp")
+                    sTotalPag.Save(Application.StartupPath + "/temp/l" + CStr(contor) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    sTotalPag = Image.FromFile(Application.StartupPath + "/a4.bmp")
                     g = Graphics.FromImage(sTotalPag)
                     Dim TitluLegenda As String = "WWW.STITCHCHARTS.EXAMPLE        " + "Legenda pagina " + CStr(contor + 1)
                     g.DrawString(TitluLegenda, fontBold, fontRenderBold, 20, 10)
@@ -1163,7 +1163,7 @@ Partial Public Class frmMain
 
             'planseta
             Dim sTotalPag As Object
-            sTotalPag = Image.FromFile(Application.StartupPath + "\" + TipPagina)
+            sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
 
             g = Graphics.FromImage(sTotalPag)
 
@@ -1214,8 +1214,8 @@ Partial Public Class frmMain
                         g.DrawString(CStr(i * 10 + (z - 1) * NSV * 10), fontBold, fontRenderBold, Me.byteStanga, 90 * i + 20 + Me.byteSus)
                     Next
 
-                    sTotalPag.Save(Application.StartupPath + "\temp\p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
-                    sTotalPag = Image.FromFile(Application.StartupPath + "\" + TipPagina)
+                    sTotalPag.Save(Application.StartupPath + "/temp/p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
                     g = Graphics.FromImage(sTotalPag)
                 Next
             Next

@@ -26,7 +26,7 @@ Public Class frmPreview
     ByVal sender As System.Object, _
     ByVal e As System.EventArgs) _
     Handles MyBase.Load
-        pcbPreview.Image = Image.FromFile(Application.StartupPath & "\temp\p1.jpg")
+        pcbPreview.Image = Image.FromFile(Application.StartupPath & "/temp/p1.jpg")
         ' index is 1-based: page n is stored in imagini(n - 1).
         index = 1
         pcbPreview.Refresh()
@@ -36,10 +36,10 @@ Public Class frmPreview
         ' give p1, p2, p3, l1, l2 in slots 0 to 4.
         ReDim imagini(NrPaginiDiagrama + NrPaginiLegenda - 1)
         For i = 1 To NrPaginiDiagrama
-            imagini(i - 1) = "\temp\p" & i & ".jpg"
+            imagini(i - 1) = "/temp/p" & i & ".jpg"
         Next i
         For i = NrPaginiDiagrama To NrPaginiDiagrama + NrPaginiLegenda - 1
-            imagini(i) = "\temp\l" & i - NrPaginiDiagrama + 1 & ".jpg"
+            imagini(i) = "/temp/l" & i - NrPaginiDiagrama + 1 & ".jpg"
         Next i
     End Sub
 
@@ -73,7 +73,7 @@ Public Class frmPreview
 
             Dim paperSize As System.Drawing.Printing.PaperSize = Nothing
 
-            If FormatPagina = -1 Then
+            If FormatPagina = 0 Then
                 For Each paperSize In Me.PD.PrinterSettings.PaperSizes
                     If paperSize.PaperName = "A4" Then
                         PD.DefaultPageSettings.PaperSize = paperSize
@@ -108,13 +108,13 @@ Public Class frmPreview
         If (NrPaginiDiagrama > 0) Then
             ' Pages print last-first: diagram pN down to p1, then legend lM down to l1. Each
             ' printed page lowers its public counter.
-            img = Image.FromFile(Application.StartupPath & "\temp\p" & NrPaginiDiagrama & ".jpg")
-            ev.Graphics.DrawImage(img, ev.Graphics.VisibleClipBounds)
+            img = Image.FromFile(Application.StartupPath & "/temp/p" & NrPaginiDiagrama & ".jpg")
+            ev.Graphics.DrawImage(img, ev.PageBounds)
             ev.HasMorePages = True
             NrPaginiDiagrama -= 1
         Else
-            img = Image.FromFile(Application.StartupPath & "\temp\l" & NrPaginiLegenda & ".jpg")
-            ev.Graphics.DrawImage(img, ev.Graphics.VisibleClipBounds)
+            img = Image.FromFile(Application.StartupPath & "/temp/l" & NrPaginiLegenda & ".jpg")
+            ev.Graphics.DrawImage(img, ev.PageBounds)
             If (NrPaginiLegenda = 1) Then
                 ev.HasMorePages = False
             Else

@@ -1,0 +1,163 @@
+Imports GoblenDesigner
+
+Public Class GoblenTest
+    Private Shared ReadOnly Temp As String = IO.Path.Combine(Application.StartupPath, "temp")
+
+    Private Shared Function Pagini() As String()
+        Return IO.Directory.GetFiles(Temp).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
+    End Function
+
+    Private Shared Function Pagina(nume As String) As Bitmap
+        Using img As New Bitmap(IO.Path.Combine(Temp, nume))
+            Return New Bitmap(img)
+        End Using
+    End Function
+
+    ''' <summary>JPEG pages keep colours only roughly.</summary>
+    Private Shared Sub Aproape(asteptat As Color, culoare As Color)
+        Assert.True(Math.Abs(CInt(asteptat.R) - culoare.R) + Math.Abs(CInt(asteptat.G) - culoare.G) + Math.Abs(CInt(asteptat.B) - culoare.B) < 60, asteptat.ToString() & " / " & culoare.ToString())
+    End Sub
+
+    ''' <summary>Fisier > Tiparire (or Tiparire color) and a look at the preview, which pas closes.</summary>
+    Private Shared Sub Tipareste(ui As Ui, meniu As MenuItem, Optional pas As Action(Of frmPreview) = Nothing)
+        ui.La(Of frmPreview)(Sub(f)
+                                 If pas IsNot Nothing Then pas(f)
+                                 f.Close()
+                             End Sub)
+        meniu.PerformClick()
+    End Sub
+
+    <Fact>
+    Sub TiparireaDaPaginileSiLegendaSiPrevizualizareaLeRasfoiesteTipaesteSiExporta()
+        Dim export = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim pdf = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).FullName
+        Dim tiparite = IO.Directory.GetFiles(pdf).Length
+        Using ui As New Ui
+            ui.Deschide(Dungi(120, 80, Patru))
+            Tipareste(ui, ui.Main.mnuPrint,
+                Sub(f)
+                    Assert.Equal({"l1.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, Pagini())
+                    Assert.Equal(New Size(672, 950), f.pcbPreview.Image.Size)
+                    For i = 1 To 4
+                        Ui.Apasa(f.ToolBarButton2)
+                    Next
+                    Assert.Equal(4, Ui.Camp(f, "index"))
+                    Ui.Apasa(f.ToolBarButton1)
+                    Assert.Equal(3, Ui.Camp(f, "index"))
+                    ui.Dosar(CType(Ui.Camp(f, "folderBrowserDialog1"), FolderBrowserDialog), export)
+                    Ui.Apasa(f.ToolBarButton4)
+                    Ui.Apasa(f.ToolBarButton3)
+                    Assert.Equal(0, f.NrPaginiDiagrama + f.NrPaginiLegenda)
+                End Sub)
+            Dim colors = CType(Ui.Camp(ui.Main, "colors"), Integer(,))
+            Using legenda = Pagina("l1.jpg")
+                For j = 0 To 3
+                    Assert.Equal(30 * 80, colors(2, j))
+                    Aproape(Patru(j), legenda.GetPixel(65, 57 + 20 * j))
+                Next
+            End Using
+        End Using
+        Assert.Equal({"l1.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, IO.Directory.GetFiles(export).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
+        Dim t0 = Date.Now
+        While IO.Directory.GetFiles(pdf).Length = tiparite AndAlso (Date.Now - t0).TotalSeconds < 30
+            Threading.Thread.Sleep(200)
+        End While
+        Dim document = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(IO.Directory.GetFiles(pdf).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()))
+        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/Type\s*/Page[^s]").Count)
+    End Sub
+
+    <Fact>
+    Sub TiparireaColorDaPatrateInCuloriileImaginiiFaraLegenda()
+        Using ui As New Ui
+            ui.Deschide(Dungi(120, 80, Patru))
+            Tipareste(ui, ui.Main.mnuPrintColor, Sub(f) Assert.Equal(0, f.NrPaginiLegenda))
+            Assert.Equal({"p1.jpg", "p2.jpg"}, Pagini())
+            Using p1 = Pagina("p1.jpg")
+                Aproape(Patru(0), p1.GetPixel(39, 44))
+                Aproape(Patru(1), p1.GetPixel(312, 44))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Sub OptiunileSchimbaPaginileUrmatoareiDiagrameSiRenuntaLePastreaza()
+        Using ui As New Ui
+            ui.Deschide(Dungi(100, 80, Patru))
+            Tipareste(ui, ui.Main.mnuPrint)
+            Assert.Equal({"l1.jpg", "p1.jpg", "p2.jpg"}, Pagini())
+            ui.La(Of frmParameters)(Sub(f)
+                                        Dim s = CType(f.Grid.SelectedObject, settingsParameters)
+                                        s.FormatPagina = enumFormatPagina.A3
+                                        s.OrientarePagina = enumOrientarePagina.Peisaj
+                                        s.Stanga = 100
+                                        s.Dreapta = 100
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+            Ui.Apasa(ui.Main.ToolBarButton6)
+            ui.La(Of frmParameters)(Sub(f)
+                                        CType(f.Grid.SelectedObject, settingsParameters).FormatPagina = enumFormatPagina.A4
+                                        f.cmdCancel.PerformClick()
+                                    End Sub)
+            ui.Main.mnuSettings.PerformClick()
+            Tipareste(ui, ui.Main.mnuPrint)
+            Assert.Equal({"l1.jpg", "p1.jpg"}, Pagini())
+            Using p1 = Pagina("p1.jpg")
+                Assert.Equal(New Size(1344, 950), p1.Size)
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Function Centru(c As Control) As String
+        Dim p = c.PointToScreen(New Point(c.Width \ 2, c.Height \ 2))
+        Return p.X & " " & p.Y
+    End Function
+
+    ''' <summary>
+    ''' Symbol 6 is drawn black here (the art is blank) and dragged with the mouse onto the first
+    ''' colour; the chart and the legend then draw it for that colour, with the colour's own name.
+    ''' </summary>
+    <Fact>
+    Sub SimbolulTrasPesteOCuloareEsteCelDinDiagramaSiLegenda()
+        Dim simb6 = IO.Path.Combine(Application.StartupPath, "simb", "6.bmp")
+        Using bmp As New Bitmap(10, 10)
+            Graphics.FromImage(bmp).Clear(Color.Black)
+            bmp.Save(simb6, Imaging.ImageFormat.Bmp)
+        End Using
+        Try
+            Using ui As New Ui
+                ui.Deschide(Dungi(120, 80, Patru))
+                Tipareste(ui, ui.Main.mnuPrint)
+                Dim randul0 = Rand0()
+                ui.La(Of frmSimb)(
+                    Sub(f)
+                        Assert.Equal(4, f.Panel1.Controls.Count)
+                        Assert.Equal(256, f.Panel2.Controls.Count)
+                        Process.Start("sh", "-c ""sleep 1; xdotool mousemove " & Centru(f.Panel2.Controls("Pic5")) & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori0")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Button1) & " sleep 0.3 click 1""")
+                    End Sub)
+                ui.Main.mnuSimboluri.PerformClick()
+                Tipareste(ui, ui.Main.mnuPrint)
+                Using p1 = Pagina("p1.jpg"), legenda = Pagina("l1.jpg")
+                    Assert.True(p1.GetPixel(36, 46).GetBrightness() < 0.3)
+                    Assert.True(p1.GetPixel(369, 46).GetBrightness() > 0.7)
+                    Assert.True(legenda.GetPixel(24, 54).GetBrightness() < 0.3)
+                End Using
+                Assert.Equal(randul0, Rand0())
+                ui.La(Of frmSimb)(Sub(f) f.Close())
+                ui.Main.mnuSimboluri.PerformClick()
+                Tipareste(ui, ui.Main.mnuPrint)
+                Using p1 = Pagina("p1.jpg")
+                    Assert.True(p1.GetPixel(36, 46).GetBrightness() > 0.7)
+                End Using
+            End Using
+        Finally
+            IO.File.Copy(IO.Path.Combine(Application.StartupPath, "simb", "1.bmp"), simb6, True)
+        End Try
+    End Sub
+
+    ''' <summary>The legend text of the first colour: stitch count, code and name.</summary>
+    Private Shared Function Rand0() As Integer()
+        Using legenda = Pagina("l1.jpg")
+            Return Enumerable.Range(100, 200).Select(Function(x) legenda.GetPixel(x, 57).ToArgb()).ToArray()
+        End Using
+    End Function
+End Class
