@@ -64,6 +64,8 @@ Public Class GoblenTest
         End While
         Dim document = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(IO.Directory.GetFiles(pdf).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()))
         Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/Type\s*/Page[^s]").Count)
+        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/MediaBox \[0 0 59[45] 84[12]\]").Count)
+        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/Subtype\s*/Image").Count)
     End Sub
 
     <Fact>

@@ -94,20 +94,22 @@ Public Class PaletaTest
         End Using
     End Sub
 
+    ''' <summary>The thread equals a colour already in the image, so the two become one.</summary>
     <Fact>
     Sub InlocuireCuloarePuneFirulAlesInLoculCuloriiAlese()
+        Dim culori = {Patru(0), Patru(1), Color.FromArgb(0, 0, 0), Patru(3)}
         Using ui As New Ui
-            ui.Deschide(Dungi(40, 20, Patru))
+            ui.Deschide(Dungi(40, 20, culori))
             ui.La(Of frmReplace)(
                 Sub(f)
-                    Dim culori = f.Panel1.Controls.Cast(Of PictureBox).Select(Function(p) p.BackColor)
-                    Assert.Equal(Argb(Patru), Argb(culori))
-                    Ui.Clic(f.Panel1.Controls.Cast(Of PictureBox).First(Function(p) p.BackColor.ToArgb() = Patru(2).ToArgb()))
+                    Assert.Equal(Argb(culori), Argb(f.Panel1.Controls.Cast(Of PictureBox).Select(Function(p) p.BackColor)))
+                    Ui.Clic(f.Panel1.Controls.Cast(Of PictureBox).First(Function(p) p.BackColor.ToArgb() = Patru(1).ToArgb()))
                     f.lvwCulori.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Negru").Selected = True
                     f.btnOK.PerformClick()
                 End Sub)
             ui.Main.mnuReplaceColors.PerformClick()
-            Assert.Equal(Argb({Patru(0), Patru(1), Color.Black, Patru(3)}), Argb(ui.Culori()))
+            Assert.Equal(Argb({Patru(0), Color.Black, Patru(3)}), Argb(ui.Culori()))
+            Assert.Equal("Numar culori = 3", ui.Main.StatusBarNumarCulori.Text)
         End Using
     End Sub
 End Class
