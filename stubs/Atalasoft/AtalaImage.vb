@@ -222,12 +222,6 @@ Namespace Atalasoft.Imaging
 
     Public Class ImageEventArgs
         Inherits EventArgs
-
-        Public ReadOnly Property Image As AtalaImage
-
-        Friend Sub New(image As AtalaImage)
-            Me.Image = image
-        End Sub
     End Class
 
     Public Delegate Sub ImageEventHandler(sender As Object, e As ImageEventArgs)

@@ -160,8 +160,6 @@ Namespace Atalasoft.Imaging.WinControls
 
         Private _display As Bitmap
         Private _zoom As Double = 1
-        Private _centered As Boolean
-        Private _antialias As AntialiasDisplayMode
         Private _mouseTool As MouseToolType
 
         Public Sub New()
@@ -180,9 +178,12 @@ Namespace Atalasoft.Imaging.WinControls
         Public Property Asynchronous As Boolean
         Public Property DisplayProfile As ColorProfile
         Public Property OutputProfile As ColorProfile
+        Public Property ScrollPosition As Point
         Public Property ScrollSize As Size
         Public Property Selection As Object
         Public Property ZoomRectangle As Rectangle
+        Public Property Centered As Boolean
+        Public Property AntialiasDisplay As AntialiasDisplayMode
 
         Public ReadOnly Property Image As AtalaImage
             Get
@@ -200,26 +201,6 @@ Namespace Atalasoft.Imaging.WinControls
             End Set
         End Property
 
-        Public Property Centered As Boolean
-            Get
-                Return _centered
-            End Get
-            Set(value As Boolean)
-                _centered = value
-                Invalidate()
-            End Set
-        End Property
-
-        Public Property AntialiasDisplay As AntialiasDisplayMode
-            Get
-                Return _antialias
-            End Get
-            Set(value As AntialiasDisplayMode)
-                _antialias = value
-                Invalidate()
-            End Set
-        End Property
-
         Public Property MouseTool As MouseToolType
             Get
                 Return _mouseTool
@@ -227,15 +208,6 @@ Namespace Atalasoft.Imaging.WinControls
             Set(value As MouseToolType)
                 _mouseTool = value
                 Cursor = If(value = MouseToolType.Edit, Cursors.Cross, Cursors.Default)
-            End Set
-        End Property
-
-        Public Property ScrollPosition As Point
-            Get
-                Return New Point(-AutoScrollPosition.X, -AutoScrollPosition.Y)
-            End Get
-            Set(value As Point)
-                AutoScrollPosition = value
             End Set
         End Property
 
@@ -276,7 +248,7 @@ Namespace Atalasoft.Imaging.WinControls
         End Sub
 
         Friend Sub Completed()
-            RaiseEvent ProcessCompleted(Me, New ImageEventArgs(Image))
+            RaiseEvent ProcessCompleted(Me, New ImageEventArgs())
         End Sub
 
         ''' <summary>Drops the shown copy, so that changes made to the image in place are seen.</summary>
@@ -294,7 +266,7 @@ Namespace Atalasoft.Imaging.WinControls
 
         Private Function Origin() As PointF
             Dim x As Single = AutoScrollPosition.X, y As Single = AutoScrollPosition.Y
-            If _centered Then
+            If Centered Then
                 x += CSng(Math.Max(0, (ClientSize.Width - Image.Width * _zoom) / 2))
                 y += CSng(Math.Max(0, (ClientSize.Height - Image.Height * _zoom) / 2))
             End If
@@ -305,7 +277,7 @@ Namespace Atalasoft.Imaging.WinControls
             MyBase.OnPaint(e)
             If Image Is Nothing Then Return
             If _display Is Nothing Then _display = Image.ToBitmap()
-            If _antialias = AntialiasDisplayMode.Never Then
+            If AntialiasDisplay = AntialiasDisplayMode.Never Then
                 e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
                 e.Graphics.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
             Else
