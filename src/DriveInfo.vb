@@ -7,20 +7,29 @@ Public Class DriveInfo
 
     Public Sub New(ByVal n As Integer)
         If IO.Directory.Exists("/sys/block") Then
-            Dim discuri = Array.FindAll(IO.Directory.GetDirectories("/sys/block"), Function(d) IO.Directory.Exists(d & "/device"))
-            Array.Sort(discuri)
-            If n < discuri.Length Then disc = discuri(n)
+            Dim discuri As New ArrayList
+            Dim d As String
+            For Each d In IO.Directory.GetDirectories("/sys/block")
+                If IO.Directory.Exists(d & "/device") Then discuri.Add(d)
+            Next
+            discuri.Sort()
+            If n < discuri.Count Then disc = discuri(n)
         End If
     End Sub
 
     ''' <summary>
-    ''' The disk's serial as the kernel gives it, or Nothing where the machine gives none.
+    ''' The disk's serial as the kernel gives it; where the disk gives none, this machine's own id
+    ''' from /etc/machine-id; Nothing where the machine gives neither.
     ''' </summary>
     Public ReadOnly Property SerialNumber() As String
         Get
-            For Each fisier In New String() {"/serial", "/device/serial"}
-                If disc IsNot Nothing AndAlso IO.File.Exists(disc & fisier) Then
-                    Dim serie = IO.File.ReadAllText(disc & fisier).Trim()
+            Dim fisiere() As String = {"/etc/machine-id"}
+            Dim fisier As String
+            Dim serie As String
+            If Not disc Is Nothing Then fisiere = New String() {disc & "/serial", disc & "/device/serial", "/etc/machine-id"}
+            For Each fisier In fisiere
+                If IO.File.Exists(fisier) Then
+                    serie = IO.File.ReadAllText(fisier).Trim()
                     If serie <> "" Then Return serie
                 End If
             Next

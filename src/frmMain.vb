@@ -785,9 +785,10 @@ Partial Public Class frmMain
                 g.FillRectangle(brush, 50 + pp * 250, linie * 20 + 30, 30, 15)
                 g.DrawString(colors(2, j) & "P - " & DenumireCuloare(1, j) & " - " & DenumireCuloare(0, j), fontBold, fontRenderBold, 100 + pp * 250, linie * 20 + 30)
                 linie = linie + 1
-                ' The page is closed after entries 40, 80, … 240 and after the last colour. The
-                ' blank page opened after the last save is never written.
-                If j = 40 Or j = 80 Or j = 120 Or j = 160 Or j = 200 Or j = 240 Or j = Me.ImageView.Image.CountColors - 1 Then
+                ' Each page holds 40 entries, as Tipareste counts them: it is closed after entries
+                ' 39, 79, … 239 and after the last colour. The blank page opened after the last
+                ' save is never written.
+                If j = 39 Or j = 79 Or j = 119 Or j = 159 Or j = 199 Or j = 239 Or j = Me.ImageView.Image.CountColors - 1 Then
                     sTotalPag.Save(Application.StartupPath + "/temp/l" + CStr(contor) + ".jpg", Imaging.ImageFormat.Jpeg)
                     sTotalPag = Image.FromFile(Application.StartupPath + "/a4.bmp")
                     g = Graphics.FromImage(sTotalPag)

@@ -107,10 +107,11 @@ Public Class frmPreview
 
         If (NrPaginiDiagrama > 0) Then
             ' Pages print last-first: diagram pN down to p1, then legend lM down to l1. Each
-            ' printed page lowers its public counter.
+            ' printed page lowers its public counter; after p1 a page follows only where legend
+            ' pages do.
             img = Image.FromFile(Application.StartupPath & "/temp/p" & NrPaginiDiagrama & ".jpg")
             ev.Graphics.DrawImage(img, ev.PageBounds)
-            ev.HasMorePages = True
+            ev.HasMorePages = NrPaginiDiagrama > 1 Or NrPaginiLegenda > 0
             NrPaginiDiagrama -= 1
         Else
             img = Image.FromFile(Application.StartupPath & "/temp/l" & NrPaginiLegenda & ".jpg")

@@ -27,21 +27,40 @@ Public Class GoblenTest
         meniu.PerformClick()
     End Sub
 
+    ''' <summary>Waits until the CUPS PDF printer has written the next job; gives the sizes of its pages.</summary>
+    Private Shared Function PaginiTiparite(pdf As String, tiparite As Integer) As String()
+        Dim t0 = Date.Now
+        Dim document = ""
+        While Not document.TrimEnd().EndsWith("%%EOF") AndAlso (Date.Now - t0).TotalSeconds < 30
+            Threading.Thread.Sleep(200)
+            If IO.Directory.GetFiles(pdf).Length > tiparite Then document = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(IO.Directory.GetFiles(pdf).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()))
+        End While
+        Assert.Equal(Text.RegularExpressions.Regex.Matches(document, "/Type\s*/Page[^s]").Count, Text.RegularExpressions.Regex.Matches(document, "/Subtype\s*/Image").Count)
+        Return Text.RegularExpressions.Regex.Matches(document, "/MediaBox \[0 0 (\d+) (\d+)\]").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value & "x" & m.Groups(2).Value).ToArray()
+    End Function
+
+    Private Shared Function DosarPdf() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).FullName
+    End Function
+
+    ''' <summary>41 colours: the legend takes 40 on its first page and the 41st on a second.</summary>
     <Fact>
     Sub TiparireaDaPaginileSiLegendaSiPrevizualizareaLeRasfoiesteTipaesteSiExporta()
+        Dim culori = Enumerable.Range(0, 41).Select(Function(i) Color.FromArgb(i * 6, 250 - i * 6, (i * 37) Mod 256)).ToArray()
         Dim export = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
-        Dim pdf = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).FullName
+        Dim pdf = DosarPdf()
         Dim tiparite = IO.Directory.GetFiles(pdf).Length
         Using ui As New Ui
-            ui.Deschide(Dungi(120, 80, Patru))
+            ui.Deschide(Dungi(123, 80, culori))
             Tipareste(ui, ui.Main.mnuPrint,
                 Sub(f)
-                    Assert.Equal({"l1.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, Pagini())
+                    Assert.Equal({"l1.jpg", "l2.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, Pagini())
                     Assert.Equal(New Size(672, 950), f.pcbPreview.Image.Size)
-                    For i = 1 To 4
+                    For i = 1 To 5
                         Ui.Apasa(f.ToolBarButton2)
                     Next
-                    Assert.Equal(4, Ui.Camp(f, "index"))
+                    Assert.Equal(5, Ui.Camp(f, "index"))
+                    Ui.Apasa(f.ToolBarButton1)
                     Ui.Apasa(f.ToolBarButton1)
                     Assert.Equal(3, Ui.Camp(f, "index"))
                     ui.Dosar(CType(Ui.Camp(f, "folderBrowserDialog1"), FolderBrowserDialog), export)
@@ -50,35 +69,41 @@ Public Class GoblenTest
                     Assert.Equal(0, f.NrPaginiDiagrama + f.NrPaginiLegenda)
                 End Sub)
             Dim colors = CType(Ui.Camp(ui.Main, "colors"), Integer(,))
-            Using legenda = Pagina("l1.jpg")
-                For j = 0 To 3
-                    Assert.Equal(30 * 80, colors(2, j))
-                    Aproape(Patru(j), legenda.GetPixel(65, 57 + 20 * j))
+            Using l1 = Pagina("l1.jpg"), l2 = Pagina("l2.jpg")
+                For j = 0 To 39
+                    Assert.Equal(3 * 80, colors(2, j))
+                    Aproape(culori(j), l1.GetPixel(65, 57 + 20 * j))
                 Next
+                Aproape(culori(40), l2.GetPixel(65, 57))
+                Aproape(Color.White, l2.GetPixel(65, 77))
             End Using
+            Assert.DoesNotContain("A aparut o eroare la listare!", ui.Mesaje)
         End Using
-        Assert.Equal({"l1.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, IO.Directory.GetFiles(export).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
-        Dim t0 = Date.Now
-        While IO.Directory.GetFiles(pdf).Length = tiparite AndAlso (Date.Now - t0).TotalSeconds < 30
-            Threading.Thread.Sleep(200)
-        End While
-        Dim document = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(IO.Directory.GetFiles(pdf).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()))
-        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/Type\s*/Page[^s]").Count)
-        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/MediaBox \[0 0 59[45] 84[12]\]").Count)
-        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(document, "/Subtype\s*/Image").Count)
+        Assert.Equal({"l1.jpg", "l2.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, IO.Directory.GetFiles(export).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
+        Dim tiparit = PaginiTiparite(pdf, tiparite)
+        Assert.Equal(5, tiparit.Length)
+        Assert.All(tiparit, Sub(m) Assert.Matches("59[45]x84[12]", m))
     End Sub
 
     <Fact>
-    Sub TiparireaColorDaPatrateInCuloriileImaginiiFaraLegenda()
+    Sub TiparireaColorDaPatrateInCuloriileImaginiiFaraLegendaSiLeTipareste()
+        Dim pdf = DosarPdf()
+        Dim tiparite = IO.Directory.GetFiles(pdf).Length
         Using ui As New Ui
             ui.Deschide(Dungi(120, 80, Patru))
-            Tipareste(ui, ui.Main.mnuPrintColor, Sub(f) Assert.Equal(0, f.NrPaginiLegenda))
+            Tipareste(ui, ui.Main.mnuPrintColor,
+                Sub(f)
+                    Assert.Equal(0, f.NrPaginiLegenda)
+                    Ui.Apasa(f.ToolBarButton3)
+                End Sub)
             Assert.Equal({"p1.jpg", "p2.jpg"}, Pagini())
             Using p1 = Pagina("p1.jpg")
                 Aproape(Patru(0), p1.GetPixel(39, 44))
                 Aproape(Patru(1), p1.GetPixel(312, 44))
             End Using
+            Assert.DoesNotContain("A aparut o eroare la listare!", ui.Mesaje)
         End Using
+        Assert.Equal(2, PaginiTiparite(pdf, tiparite).Length)
     End Sub
 
     <Fact>

@@ -37,6 +37,12 @@ Public Class InregistrareTest
         End Using
     End Sub
 
+    ''' <summary>Where no disk gives a serial, the check reads this machine's id, never a one-character serial.</summary>
+    <Fact>
+    Sub FaraSerialDeDiscSeriaEsteIdulMasinii()
+        Assert.Equal(IO.File.ReadAllText("/etc/machine-id").Trim(), New DriveInfo(99).SerialNumber)
+    End Sub
+
     <Fact>
     Sub DespreArataNumeleSiVersiunea()
         Using ui As New Ui

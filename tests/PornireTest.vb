@@ -45,5 +45,7 @@ Public Class PornireTest
         Dim chm = IO.File.ReadAllText(jurnal).Trim()
         Assert.Equal(IO.Path.Combine(Application.StartupPath, "goblendesigner.chm"), chm)
         Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(chm), 0, 4))
+        ' xchm renders a page named .html; one named .htm it shows as its source.
+        Assert.Contains("/index.html", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(chm)))
     End Sub
 End Class

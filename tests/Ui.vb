@@ -118,8 +118,6 @@ Public Class Ui
             CType(sender, Timer).Dispose()
             PornesteCeas()
             Try
-                ' Xvfb has no window manager to give the dialog the focus, so it is activated here.
-                GetType(Form).GetMethod("OnActivated", Ascuns).Invoke(f, {EventArgs.Empty})
                 pas.Value.Invoke(f)
             Catch ex As Exception
                 Erori.Add(ex)
