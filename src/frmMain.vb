@@ -156,6 +156,7 @@ Partial Public Class frmMain
                 ' the palette.
                 Me.ImageView.ApplyCommand(New ResampleCommand(New Rectangle(0, 0, Me.ImageView.Image.Width, Me.ImageView.Image.Height), New Size(New Point(frmRedimDlg.iLatime, frmRedimDlg.iInaltime)), ResampleMethod.NearestNeighbor), "Redimensionare")
             End If
+            frmRedimDlg.Dispose()
 
             If Me.ImageView.Image.PixelFormat = PixelFormat.Format8bppIndexed Then
                 ' Resizing may change the palette, so thread names are dropped.
@@ -376,6 +377,7 @@ Partial Public Class frmMain
     Private Sub mnuMouline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMouline.Click
         Dim frmMouline As New frmMouline
         frmMouline.ShowDialog()
+        frmMouline.Dispose()
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -453,6 +455,11 @@ Partial Public Class frmMain
                     Dim pos As Long = inStream.Seek(0, SeekOrigin.Begin)
                     Dim tlaImage As AtalaImage = tlaCodec.Read(inStream, progressHandler)
                     ImageView.Images.Replace(tlaImage)
+                    inStream.Close()
+                Else
+                    ' A file the decoder does not recognise loads nothing, and the image shown stays.
+                    inStream.Close()
+                    Exit Sub
                 End If
 
             Else
@@ -643,7 +650,10 @@ Partial Public Class frmMain
                 r = Me.ImageView.Image.Palette.GetEntry(j).R
                 g = Me.ImageView.Image.Palette.GetEntry(j).G
                 b = Me.ImageView.Image.Palette.GetEntry(j).B
-                k = 100000
+                ' Above the largest squared distance, 3 * 255 ^ 2, so the nearest thread always
+                ' wins; with no threads the entry keeps its own colour.
+                k = Integer.MaxValue
+                r1 = r : g1 = g : b1 = b
 
                 For Each Culoare As Culoare In myPaleta
                     ' Squared RGB distance: (10, 20, 30) against (13, 24, 30) gives 9 + 16 + 0 =
@@ -762,12 +772,16 @@ Partial Public Class frmMain
                     ' Each page is saved and a fresh blank template is loaded, so the next page
                     ' does not draw over this one.
                     sTotalPag.Save(Application.StartupPath + "/temp/p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    g.Dispose()
+                    sTotalPag.Dispose()
                     sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
                     g = Graphics.FromImage(sTotalPag)
                 Next
             Next
 
             ' Legend pages always use the A4 portrait template, whatever the chart format.
+            g.Dispose()
+            sTotalPag.Dispose()
             sTotalPag = Image.FromFile(Application.StartupPath + "/a4.bmp")
             g = Graphics.FromImage(sTotalPag)
             g.DrawString("WWW.STITCHCHARTS.EXAMPLE        " + "Legenda pagina 1", fontBold, fontRenderBold, 20, 10)
@@ -783,6 +797,7 @@ Partial Public Class frmMain
                 g.DrawImage(sSimb(colors(1, j)), 20 + pp * 250, linie * 20 + 30)
                 brush = New SolidBrush(Color.FromArgb(colors(0, j)))
                 g.FillRectangle(brush, 50 + pp * 250, linie * 20 + 30, 30, 15)
+                brush.Dispose()
                 g.DrawString(colors(2, j) & "P - " & DenumireCuloare(1, j) & " - " & DenumireCuloare(0, j), fontBold, fontRenderBold, 100 + pp * 250, linie * 20 + 30)
                 linie = linie + 1
                 ' Each page holds 40 entries, as Tipareste counts them: it is closed after entries
@@ -790,6 +805,8 @@ Partial Public Class frmMain
                 ' save is never written.
                 If j = 39 Or j = 79 Or j = 119 Or j = 159 Or j = 199 Or j = 239 Or j = Me.ImageView.Image.CountColors - 1 Then
                     sTotalPag.Save(Application.StartupPath + "/temp/l" + CStr(contor) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    g.Dispose()
+                    sTotalPag.Dispose()
                     sTotalPag = Image.FromFile(Application.StartupPath + "/a4.bmp")
                     g = Graphics.FromImage(sTotalPag)
                     Dim TitluLegenda As String = "WWW.STITCHCHARTS.EXAMPLE        " + "Legenda pagina " + CStr(contor + 1)
@@ -799,6 +816,8 @@ Partial Public Class frmMain
 
                 End If
             Next
+            g.Dispose()
+            sTotalPag.Dispose()
             sTotalPag = Nothing
         Catch ex As Exception
             MsgBox("Error on mnuGenereazaHarta")
@@ -1198,6 +1217,7 @@ Partial Public Class frmMain
                             ' 8 px squares on a 9 px pitch leave a 1 px line between stitches,
                             ' plus 1 extra px after every 10, as in the symbol chart.
                             g.FillRectangle(brush, 9 * i + CInt(Math.Ceiling(i / 10)) + Me.byteStanga + 15, 9 * j + CInt(Math.Ceiling(j / 10)) + Me.byteSus + 20, 8, 8)
+                            brush.Dispose()
                         Next
                     Next
 
@@ -1216,10 +1236,14 @@ Partial Public Class frmMain
                     Next
 
                     sTotalPag.Save(Application.StartupPath + "/temp/p" + CStr((z - 1) * NPO + k) + ".jpg", Imaging.ImageFormat.Jpeg)
+                    g.Dispose()
+                    sTotalPag.Dispose()
                     sTotalPag = Image.FromFile(Application.StartupPath + "/" + TipPagina)
                     g = Graphics.FromImage(sTotalPag)
                 Next
             Next
+            g.Dispose()
+            sTotalPag.Dispose()
             sTotalPag = Nothing
         Catch ex As Exception
             MsgBox("Error on GenereazaHartaColor")

@@ -188,5 +188,6 @@ Public Class frmMouline
 
         ' Modal, so the main form waits until the colour list is closed.
         frmCulori.ShowDialog()
+        frmCulori.Dispose()
     End Sub
 End Class

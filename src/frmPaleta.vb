@@ -27,6 +27,8 @@ Partial Public Class frmPaleta
             cboPaleta.DataSource = dsPaleta.Tables("Paleta")
             cboPaleta.DisplayMember = "NumePaleta"
             cboPaleta.ValueMember = "IDPaleta"
+            ' The colours table exists even when there is no palette to fill it from.
+            dsPaleta.Tables.Add("Culori")
 
             If cboPaleta.SelectedValue Is Nothing = False Then
 
@@ -115,6 +117,9 @@ Partial Public Class frmPaleta
             lblCuloare.BackColor = Color.FromArgb(CInt(lvwCulori.SelectedItems(0).SubItems(2).Text), _
                                                     CInt(lvwCulori.SelectedItems(0).SubItems(3).Text), _
                                                     CInt(lvwCulori.SelectedItems(0).SubItems(4).Text))
+            ' A selected colour can be modified or deleted, also after a new palette turned both off.
+            btnModificaCuloarea.Enabled = True
+            btnStergeCuloare.Enabled = True
         End If
     End Sub
 
@@ -135,12 +140,15 @@ Partial Public Class frmPaleta
                 dr(1) = frmAddPaleta.txtPaleta.Text
                 dsPaleta.Tables("paleta").Rows.Add(dr)
                 daPaleta.Update(dsPaleta, "Paleta")
+                ' The first palette of an empty database gives the colour commands their adapter.
+                If Me.adapter Is Nothing Then Me.PopuleazalvwCulori()
                 Me.btnStergePaleta.Enabled = True
                 Me.btnModificaCuloarea.Enabled = False
                 Me.btnStergeCuloare.Enabled = False
             End If
 
         End If
+        frmAddPaleta.Dispose()
     End Sub
 
     Private Sub btnStergePaleta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStergePaleta.Click
@@ -209,10 +217,10 @@ Partial Public Class frmPaleta
             _SQLConnection.Close()
             ' Reloading from the database gives the new row its IDCuloare in the list Tag.
             Call Me.PopuleazalvwCulori()
-            frmAddColor.Dispose()
 
 
         End If
+        frmAddColor.Dispose()
     End Sub
 
     Private Sub btnStergeCuloare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStergeCuloare.Click
@@ -273,6 +281,7 @@ Partial Public Class frmPaleta
                 _SQLConnection.Close()
                 Call Me.PopuleazalvwCulori()
             End If
+            frmAddColor.Dispose()
         End If
 
     End Sub

@@ -68,6 +68,8 @@ Public Class frmPreview
     End Sub
 
     Private Sub Print()
+        ' pd_PrintPage counts the pages down; they are set back after printing for the next print.
+        Dim nrDiagrama As Integer = NrPaginiDiagrama, nrLegenda As Byte = NrPaginiLegenda
         Try
             PD = New PrintDocument
 
@@ -98,6 +100,8 @@ Public Class frmPreview
         Catch ex As Exception
             MessageBox.Show("A aparut o eroare la listare!", ex.ToString)
         End Try
+        NrPaginiDiagrama = nrDiagrama
+        NrPaginiLegenda = nrLegenda
     End Sub
 
     Private Sub pd_PrintPage(ByVal sender As Object, _

@@ -36,10 +36,10 @@ Public Class frmRedim
 
     ''' <summary>
     ''' The caller must fill txtLatime and txtInaltime with the original size before showing; CInt
-    ''' throws on empty or non-numeric text. Runs on Load too: Mono raises Activated only where a
-    ''' window manager gives the dialog the focus.
+    ''' throws on empty or non-numeric text. Runs once, on Load, so a return to the dialog keeps the
+    ''' original size.
     ''' </summary>
-    Private Sub frmRedim_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Load
+    Private Sub frmRedim_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         iOriginalHight = CInt(txtInaltime.Text)
         iOriginalWidth = CInt(txtLatime.Text)
         txtDimensiuneNoua.Text = CStr(iOriginalWidth) & " x " & CStr(iOriginalHight) & " pixeli"

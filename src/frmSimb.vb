@@ -5,8 +5,8 @@ Imports System
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Symbol picker window: dragging begins from Panel2, and each drag carries that panel's first
-''' child control.
+''' Symbol picker window: dragging begins from Panel2, and each drag carries the image of that
+''' panel's first child control.
 ''' </summary>
 Public Class frmSimb
 
@@ -32,7 +32,7 @@ Public Class frmSimb
     Private Sub Panel2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseDown
         '//The user is dragging, so start it!
         Try
-            Panel2.DoDragDrop(Panel2.Controls.Item(0), DragDropEffects.Copy)
+            Panel2.DoDragDrop(New DataObject(DataFormats.Bitmap, CType(Panel2.Controls.Item(0), PictureBox).Image), DragDropEffects.Copy)
         Catch
             System.Windows.Forms.MessageBox.Show("It looks like the dog ate my picture... Try again :-)", "Hmmmnnnn...", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try

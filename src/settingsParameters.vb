@@ -20,7 +20,7 @@ Public Class settingsParameters
     ''' DefaultValue does not set the field. The grid only uses it to decide bold display and
     ''' what Reset restores.
     ''' </summary>
-    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.Description("Numarul de pixeli lasati liberi in stanga paginii"), System.ComponentModel.DefaultValue(10)> _
+    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.Description("Numarul de pixeli lasati liberi in stanga paginii"), System.ComponentModel.DefaultValue(GetType(Byte), "0")> _
         Public Property Stanga() As Byte
         Get
             Return byteStanga
@@ -30,7 +30,7 @@ Public Class settingsParameters
         End Set
     End Property
 
-    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.Description("Numarul de pixeli lasati liberi in dreapta paginii"), System.ComponentModel.DefaultValue(11)> _
+    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.Description("Numarul de pixeli lasati liberi in dreapta paginii"), System.ComponentModel.DefaultValue(GetType(Byte), "0")> _
         Public Property Dreapta() As Byte
         Get
             Return byteDreapta
@@ -50,7 +50,7 @@ Public Class settingsParameters
         End Set
     End Property
 
-    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.DefaultValue(5), System.ComponentModel.Description("Numarul de pixeli lasati liberi in jos paginii")> _
+    <System.ComponentModel.CategoryAttribute("Margini"), System.ComponentModel.DefaultValue(GetType(Byte), "11"), System.ComponentModel.Description("Numarul de pixeli lasati liberi in jos paginii")> _
         Public Property Jos() As Byte
         Get
             Return byteJos

@@ -33,12 +33,19 @@ Public Class EditareTest
                                                                  f.txtInaltime1.Text = "50"
                                                              End Sub))
             Assert.Equal(New Size(30, 10), Marime(ui))
-            Assert.Equal("90 x 30 pixeli", Redimensioneaza(ui, Sub(f)
+            ' Back in the dialog after another window, percent still counts from the original 30.
+            Assert.Equal("15 x 10 pixeli", Redimensioneaza(ui, Sub(f)
+                                                                 f.txtLatime.Text = "60"
+                                                                 GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                                                 f.optDimensiuneProcent.Checked = True
+                                                                 f.txtLatime1.Text = "50"
+                                                             End Sub))
+            Assert.Equal("90 x 60 pixeli", Redimensioneaza(ui, Sub(f)
                                                                  f.chkAspect.Checked = True
                                                                  f.txtLatime.Text = "90"
                                                              End Sub))
-            Assert.Equal(New Size(90, 30), Marime(ui))
-            Assert.Equal("Dimensiune: 90x30", ui.Main.StatusBarInfo.Text)
+            Assert.Equal(New Size(90, 60), Marime(ui))
+            Assert.Equal("Dimensiune: 90x60", ui.Main.StatusBarInfo.Text)
             Assert.Equal(4, ui.Culori().Length)
         End Using
     End Sub
@@ -87,6 +94,18 @@ Public Class EditareTest
             ui.Main.OpenDialog.FilterIndex = 2
             ui.Deschide(Dungi(30, 10, Patru, Imaging.ImageFormat.Jpeg))
             Assert.Equal("Dimensiune: 30x10", ui.Main.StatusBarInfo.Text)
+            Assert.Empty(ui.Mesaje)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub UnFisierTlaNerecunoscutNuDeschideNimic()
+        Dim tla = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".tla")
+        IO.File.WriteAllText(tla, "nu este o imagine")
+        Using ui As New Ui
+            ui.Deschide(tla)
+            Assert.Null(ui.Main.ImageView.Image)
+            Assert.False(ui.Main.mnuEdit.Enabled)
             Assert.Empty(ui.Mesaje)
         End Using
     End Sub

@@ -66,7 +66,7 @@ Public Class GoblenTest
                     ui.Dosar(CType(Ui.Camp(f, "folderBrowserDialog1"), FolderBrowserDialog), export)
                     Ui.Apasa(f.ToolBarButton4)
                     Ui.Apasa(f.ToolBarButton3)
-                    Assert.Equal(0, f.NrPaginiDiagrama + f.NrPaginiLegenda)
+                    Ui.Apasa(f.ToolBarButton3)
                 End Sub)
             Dim colors = CType(Ui.Camp(ui.Main, "colors"), Integer(,))
             Using l1 = Pagina("l1.jpg"), l2 = Pagina("l2.jpg")
@@ -80,7 +80,8 @@ Public Class GoblenTest
             Assert.DoesNotContain("A aparut o eroare la listare!", ui.Mesaje)
         End Using
         Assert.Equal({"l1.jpg", "l2.jpg", "p1.jpg", "p2.jpg", "p3.jpg"}, IO.Directory.GetFiles(export).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
-        Dim tiparit = PaginiTiparite(pdf, tiparite)
+        ' The second of the two prints.
+        Dim tiparit = PaginiTiparite(pdf, tiparite + 1)
         Assert.Equal(5, tiparit.Length)
         Assert.All(tiparit, Sub(m) Assert.Matches("59[45]x84[12]", m))
     End Sub
@@ -142,6 +143,7 @@ Public Class GoblenTest
     ''' <summary>
     ''' Symbol 6 is drawn black here (the art is blank) and dragged with the mouse onto the first
     ''' colour; the chart and the legend then draw it for that colour, with the colour's own name.
+    ''' A drag from the symbol panel between the symbols gives the second colour the first symbol.
     ''' </summary>
     <Fact>
     Sub SimbolulTrasPesteOCuloareEsteCelDinDiagramaSiLegenda()
@@ -159,9 +161,11 @@ Public Class GoblenTest
                     Sub(f)
                         Assert.Equal(4, f.Panel1.Controls.Count)
                         Assert.Equal(256, f.Panel2.Controls.Count)
-                        Process.Start("sh", "-c ""sleep 1; xdotool mousemove " & Centru(f.Panel2.Controls("Pic5")) & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori0")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Button1) & " sleep 0.3 click 1""")
+                        Dim gol = f.Panel2.PointToScreen(New Point(8, 16))
+                        Process.Start("sh", "-c ""sleep 1; xdotool mousemove " & gol.X & " " & gol.Y & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori1")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Panel2.Controls("Pic5")) & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori0")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Button1) & " sleep 0.3 click 1""")
                     End Sub)
                 ui.Main.mnuSimboluri.PerformClick()
+                Assert.Equal(0, CType(Ui.Camp(ui.Main, "colors"), Integer(,))(1, 1))
                 Tipareste(ui, ui.Main.mnuPrint)
                 Using p1 = Pagina("p1.jpg"), legenda = Pagina("l1.jpg")
                     Assert.True(p1.GetPixel(36, 46).GetBrightness() < 0.3)

@@ -20,10 +20,7 @@ Public Class PaletaTest
                               End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Each step in its own opening of Goblen > Paleta Culori, as the form keeps the colour buttons
-    ''' off after a new palette until it opens again.
-    ''' </summary>
+    ''' <summary>A new palette turns the colour buttons off until a colour is selected.</summary>
     <Fact>
     Sub PaleteleSiCuloriileSeAdaugaModificaSiStergInBazaDeDate()
         Using ui As New Ui
@@ -42,12 +39,6 @@ Public Class PaletaTest
                     f.cboPaleta.SelectedIndex = Array.IndexOf(Palete(f), "Proba")
                     Culoare(ui, "Mov", "552", 128, 0, 128)
                     f.btnCuloareNoua.PerformClick()
-                    f.cmdCancel.PerformClick()
-                End Sub)
-            ui.Main.mnuPaleta.PerformClick()
-            ui.La(Of frmPaleta)(
-                Sub(f)
-                    f.cboPaleta.SelectedIndex = Array.IndexOf(Palete(f), "Proba")
                     Assert.Equal({"Mov|552|128|0|128"}, Culori(f))
                     f.lvwCulori.Items(0).Selected = True
                     Culoare(ui, "Mov", "552", 128, 10, 129)
@@ -77,6 +68,40 @@ Public Class PaletaTest
         End Using
     End Sub
 
+    ''' <summary>The first palette of a database left with none gets its colours.</summary>
+    <Fact>
+    Sub PrimaPaletaDintrOBazaFaraPaletePrimesteCulori()
+        Dim mdb = IO.Path.Combine(Application.StartupPath, "mouline.mdb")
+        Dim baza = IO.File.ReadAllBytes(mdb)
+        Try
+            Using ui As New Ui
+                ui.La(Of frmPaleta)(Sub(f)
+                                        While f.btnStergePaleta.Enabled
+                                            f.btnStergePaleta.PerformClick()
+                                        End While
+                                        f.cmdCancel.PerformClick()
+                                    End Sub)
+                ui.Main.mnuPaleta.PerformClick()
+                ui.La(Of frmPaleta)(
+                    Sub(f)
+                        Assert.Empty(Palete(f))
+                        ui.La(Of frmAddPalete)(Sub(d)
+                                                   d.txtPaleta.Text = "Prima"
+                                                   d.btnOK.PerformClick()
+                                               End Sub)
+                        f.btnPaletaNoua.PerformClick()
+                        Culoare(ui, "Mov", "552", 128, 0, 128)
+                        f.btnCuloareNoua.PerformClick()
+                        Assert.Equal({"Mov|552|128|0|128"}, Culori(f))
+                        f.cmdCancel.PerformClick()
+                    End Sub)
+                ui.Main.mnuPaleta.PerformClick()
+            End Using
+        Finally
+            IO.File.WriteAllBytes(mdb, baza)
+        End Try
+    End Sub
+
     Private Shared Function Argb(culori As IEnumerable(Of Color)) As Integer()
         Return culori.Select(Function(c) c.ToArgb()).OrderBy(Function(c) c).ToArray()
     End Function
@@ -91,6 +116,28 @@ Public Class PaletaTest
             Assert.Equal(Argb({Color.FromArgb(199, 43, 59), Color.FromArgb(5, 101, 23), Color.FromArgb(19, 71, 125), Color.FromArgb(255, 214, 0)}), Argb(ui.Culori()))
             ui.Main.mnuUndo.PerformClick()
             Assert.Equal(Argb(Patru), Argb(ui.Culori()))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Only the threads left checked count: with none the image keeps its colours; a single one far
+    ''' from every colour of the image still takes all of them.
+    ''' </summary>
+    <Fact>
+    Sub AplicaPaletaCuFireleBifate()
+        Dim culori = {Color.FromArgb(0, 0, 0), Color.FromArgb(0, 0, 60)}
+        Using ui As New Ui
+            ui.Deschide(Dungi(40, 20, culori))
+            For Each bifat In {"", "Alb"}
+                ui.La(Of frmPaleta)(Sub(f)
+                                        For Each i As ListViewItem In f.lvwCulori.Items
+                                            i.Checked = i.Text = bifat
+                                        Next
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+                ui.Main.mnuPaleta.PerformClick()
+                Assert.Equal(If(bifat = "", Argb(culori), Argb({Color.White})), Argb(ui.Culori()))
+            Next
         End Using
     End Sub
 
