@@ -162,7 +162,7 @@ Public Class GoblenTest
                         Assert.Equal(4, f.Panel1.Controls.Count)
                         Assert.Equal(256, f.Panel2.Controls.Count)
                         Dim gol = f.Panel2.PointToScreen(New Point(8, 16))
-                        Process.Start("sh", "-c ""sleep 1; xdotool mousemove " & gol.X & " " & gol.Y & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori1")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Panel2.Controls("Pic5")) & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & Centru(f.Panel1.Controls("PicCulori0")) & " sleep 0.5 mouseup 1 sleep 1 mousemove " & Centru(f.Button1) & " sleep 0.3 click 1""")
+                        Process.Start("sh", "-c ""sleep 1; xdotool " & Trage(gol.X & " " & gol.Y, Centru(f.Panel1.Controls("PicCulori1"))) & Trage(Centru(f.Panel2.Controls("Pic5")), Centru(f.Panel1.Controls("PicCulori0"))) & "mousemove " & Centru(f.Button1) & " sleep 0.3 click 1""")
                     End Sub)
                 ui.Main.mnuSimboluri.PerformClick()
                 Assert.Equal(0, CType(Ui.Camp(ui.Main, "colors"), Integer(,))(1, 1))
@@ -184,6 +184,11 @@ Public Class GoblenTest
             IO.File.Copy(IO.Path.Combine(Application.StartupPath, "simb", "1.bmp"), simb6, True)
         End Try
     End Sub
+
+    ''' <summary>xdotool's steps of a mouse drag from one screen point to another.</summary>
+    Private Shared Function Trage(de As String, la As String) As String
+        Return "mousemove " & de & " sleep 0.3 mousedown 1 sleep 0.3 mousemove_relative -- -20 0 sleep 0.3 mousemove " & la & " sleep 0.5 mouseup 1 sleep 1 "
+    End Function
 
     ''' <summary>The legend text of the first colour: stitch count, code and name.</summary>
     Private Shared Function Rand0() As Integer()
