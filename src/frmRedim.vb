@@ -15,7 +15,7 @@ Public Class frmRedim
         AddHandler txtInaltime1.TextChanged, AddressOf txtInaltime1_TextChanged
     End Sub
 
-    Private iOriginalHight As Integer
+    Private iOriginalHeight As Integer
     Private iOriginalWidth As Integer
 
     Public iLatime As Integer
@@ -39,10 +39,10 @@ Public Class frmRedim
     ''' throws on empty or non-numeric text. Runs once, on Load, so a return to the dialog keeps the
     ''' original size.
     ''' </summary>
-    Private Sub frmRedim_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        iOriginalHight = CInt(txtInaltime.Text)
+    Private Sub frmRedim_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        iOriginalHeight = CInt(txtInaltime.Text)
         iOriginalWidth = CInt(txtLatime.Text)
-        txtDimensiuneNoua.Text = CStr(iOriginalWidth) & " x " & CStr(iOriginalHight) & " pixeli"
+        txtDimensiuneNoua.Text = CStr(iOriginalWidth) & " x " & CStr(iOriginalHeight) & " pixeli"
     End Sub
 
     ''' <summary>
@@ -62,7 +62,7 @@ Public Class frmRedim
     End Sub
 
     Private Sub txtInaltime1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If optDimensiuneProcent.Checked And IsNumeric(txtInaltime1.Text) Then SeteazaInaltime(CInt(iOriginalHight * CDbl(txtInaltime1.Text) / 100))
+        If optDimensiuneProcent.Checked And IsNumeric(txtInaltime1.Text) Then SeteazaInaltime(CInt(iOriginalHeight * CDbl(txtInaltime1.Text) / 100))
     End Sub
 
     ''' <summary>
@@ -70,13 +70,13 @@ Public Class frmRedim
     ''' </summary>
     Private Sub SeteazaLatime(ByVal latime As Integer)
         iLatime = latime
-        If chkAspect.Checked Then iInaltime = CInt(latime * iOriginalHight / iOriginalWidth)
+        If chkAspect.Checked Then iInaltime = CInt(latime * iOriginalHeight / iOriginalWidth)
         txtDimensiuneNoua.Text = CStr(iLatime) & " x " & CStr(iInaltime) & " pixeli"
     End Sub
 
     Private Sub SeteazaInaltime(ByVal inaltime As Integer)
         iInaltime = inaltime
-        If chkAspect.Checked Then iLatime = CInt(inaltime * iOriginalWidth / iOriginalHight)
+        If chkAspect.Checked Then iLatime = CInt(inaltime * iOriginalWidth / iOriginalHeight)
         txtDimensiuneNoua.Text = CStr(iLatime) & " x " & CStr(iInaltime) & " pixeli"
     End Sub
 End Class
