@@ -19,7 +19,7 @@ Public Class frmMouline
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMouline_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Sets a search mode so cmdCauta_Click never sees SelectedIndex -1.
         cboTipCautare.SelectedIndex = 0
         ' The Jet database must sit next to the executable.
@@ -112,15 +112,15 @@ Public Class frmMouline
     ''' (110,90,100) give 3*100 + 4*100 + 0 = 700 weighted, or 200 unweighted.
     ''' </summary>
     Private Sub cmdCauta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCauta.Click
-        Dim intUlt As Integer
-        Dim intSec As Integer
+        Dim intPondereRosu As Integer
+        Dim intPondereVerde As Integer
 
         If cboTipCautare.SelectedIndex = 0 Then
-            intUlt = 3
-            intSec = 4
+            intPondereRosu = 3
+            intPondereVerde = 4
         Else
-            intUlt = 1
-            intSec = 1
+            intPondereRosu = 1
+            intPondereVerde = 1
         End If
 
         ' Above the largest weighted distance (8 * 255^2 = 520200), so the first row of a
@@ -130,8 +130,8 @@ Public Class frmMouline
         For Each dr In dsPaleta.Tables("Anchor").Rows
             ' Strict ">" keeps the earliest row on ties. If a table is empty, its label and panel
             ' keep their previous contents. Columns 2, 3 and 4 are read as red, green and blue.
-            If intDiffMin > (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
-                intDiffMin = (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
+            If intDiffMin > (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
+                intDiffMin = (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
                 lblAnchor.Text = dr(0) & " - " & dr(1) & " - " & dr(2) & " - " & dr(3) & " - " & dr(4)
                 pnlAnchor.BackColor = System.Drawing.Color.FromArgb(CInt(dr(2)), CInt(dr(3)), CInt(dr(4)))
             End If
@@ -139,8 +139,8 @@ Public Class frmMouline
 
         intDiffMin = 10000000
         For Each dr In dsPaleta.Tables("Coates").Rows
-            If intDiffMin > (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
-                intDiffMin = (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
+            If intDiffMin > (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
+                intDiffMin = (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
                 lblCoates.Text = dr(0) & " - " & dr(1) & " - " & dr(2) & " - " & dr(3) & " - " & dr(4)
                 pnlCoates.BackColor = System.Drawing.Color.FromArgb(CInt(dr(2)), CInt(dr(3)), CInt(dr(4)))
             End If
@@ -148,8 +148,8 @@ Public Class frmMouline
 
         intDiffMin = 10000000
         For Each dr In dsPaleta.Tables("DMC").Rows
-            If intDiffMin > (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
-                intDiffMin = (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
+            If intDiffMin > (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
+                intDiffMin = (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
                 lblDMC.Text = dr(0) & " - " & dr(1) & " - " & dr(2) & " - " & dr(3) & " - " & dr(4)
                 pnlDMC.BackColor = System.Drawing.Color.FromArgb(CInt(dr(2)), CInt(dr(3)), CInt(dr(4)))
             End If
@@ -157,8 +157,8 @@ Public Class frmMouline
 
         intDiffMin = 10000000
         For Each dr In dsPaleta.Tables("Madeira").Rows
-            If intDiffMin > (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
-                intDiffMin = (intUlt * ((dr(2) - txtRed.Text) ^ 2) + intSec * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
+            If intDiffMin > (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2)) Then
+                intDiffMin = (intPondereRosu * ((dr(2) - txtRed.Text) ^ 2) + intPondereVerde * ((dr(3) - txtGreen.Text) ^ 2) + ((dr(4) - txtBlue.Text) ^ 2))
                 lblMadeira.Text = dr(0) & " - " & dr(1) & " - " & dr(2) & " - " & dr(3) & " - " & dr(4)
                 pnlMadeira.BackColor = System.Drawing.Color.FromArgb(CInt(dr(2)), CInt(dr(3)), CInt(dr(4)))
             End If
