@@ -230,12 +230,12 @@ Partial Public Class frmPaleta
             Dim x As Object
             x = New OleDb.OleDbCommandBuilder(adapter)
 
-            Dim DeleteAddColorCmd As New OleDbCommand
-            DeleteAddColorCmd.CommandText = "DELETE FROM tblCulori where idCuloare=@IDCuloare"
-            DeleteAddColorCmd.Connection = _SQLConnection
-            DeleteAddColorCmd.Parameters.Add("@IDCuloare", OleDbType.Integer).Value = lvwCulori.SelectedItems(0).Tag
-            adapter.DeleteCommand = DeleteAddColorCmd
-            If DeleteAddColorCmd.ExecuteNonQuery > 0 Then
+            Dim DeleteColorCmd As New OleDbCommand
+            DeleteColorCmd.CommandText = "DELETE FROM tblCulori where idCuloare=@IDCuloare"
+            DeleteColorCmd.Connection = _SQLConnection
+            DeleteColorCmd.Parameters.Add("@IDCuloare", OleDbType.Integer).Value = lvwCulori.SelectedItems(0).Tag
+            adapter.DeleteCommand = DeleteColorCmd
+            If DeleteColorCmd.ExecuteNonQuery > 0 Then
                 ' The list item is removed only when the database reported a deleted row.
                 Me.lvwCulori.SelectedItems(0).Remove()
             End If
@@ -259,21 +259,21 @@ Partial Public Class frmPaleta
                 _SQLConnection.Open()
                 Dim x As Object
                 x = New OleDb.OleDbCommandBuilder(adapter)
-                Dim AddColorCmd As New OleDbCommand
+                Dim UpdateColorCmd As New OleDbCommand
 
-                AddColorCmd.CommandText = "UPDATE tblCulori SET Nume=@Nume,Codfurnizor=@Codfurnizor, Red=@Red, Green=@Green, Blue=@Blue WHERE IDCuloare=@IDCuloare"
-                AddColorCmd.Connection = _SQLConnection
+                UpdateColorCmd.CommandText = "UPDATE tblCulori SET Nume=@Nume,Codfurnizor=@Codfurnizor, Red=@Red, Green=@Green, Blue=@Blue WHERE IDCuloare=@IDCuloare"
+                UpdateColorCmd.Connection = _SQLConnection
                 ' Added in the same order as the SET list, with @IDCuloare last to match the WHERE
                 ' clause; reordering would write values into the wrong columns.
-                AddColorCmd.Parameters.Add("@Nume", OleDbType.VarChar).Value = frmAddColor.txtCuloare.Text
-                AddColorCmd.Parameters.Add("@CodFurnizor", OleDbType.VarChar).Value = frmAddColor.txtCodFurnizor.Text
-                AddColorCmd.Parameters.Add("@Red", OleDbType.Integer).Value = frmAddColor.txtRed.Text
-                AddColorCmd.Parameters.Add("@Green", OleDbType.Integer).Value = frmAddColor.txtGreen.Text
-                AddColorCmd.Parameters.Add("@Blue", OleDbType.Integer).Value = frmAddColor.txtBlue.Text
-                AddColorCmd.Parameters.Add("@IDCuloare", OleDbType.Integer).Value = lvwCulori.SelectedItems(0).Tag
+                UpdateColorCmd.Parameters.Add("@Nume", OleDbType.VarChar).Value = frmAddColor.txtCuloare.Text
+                UpdateColorCmd.Parameters.Add("@CodFurnizor", OleDbType.VarChar).Value = frmAddColor.txtCodFurnizor.Text
+                UpdateColorCmd.Parameters.Add("@Red", OleDbType.Integer).Value = frmAddColor.txtRed.Text
+                UpdateColorCmd.Parameters.Add("@Green", OleDbType.Integer).Value = frmAddColor.txtGreen.Text
+                UpdateColorCmd.Parameters.Add("@Blue", OleDbType.Integer).Value = frmAddColor.txtBlue.Text
+                UpdateColorCmd.Parameters.Add("@IDCuloare", OleDbType.Integer).Value = lvwCulori.SelectedItems(0).Tag
 
-                adapter.UpdateCommand = AddColorCmd
-                If AddColorCmd.ExecuteNonQuery > 0 Then
+                adapter.UpdateCommand = UpdateColorCmd
+                If UpdateColorCmd.ExecuteNonQuery > 0 Then
                     MsgBox("Culoarea a fost modificata", MsgBoxStyle.Information)
                 Else
                     MsgBox("Culoarea nu a fost modificata!", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
