@@ -382,7 +382,7 @@ Partial Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Button 7 (tbEdit) is hidden but still gates pixel editing through its Pushed state.
-        Me.tbMain.Buttons(7).Visible = False
+        Me.tbEdit.Visible = False
         ' Commands run synchronously, so code right after ApplyCommand sees the changed image.
         Me.ImageView.Asynchronous = False
         Me.byteSus = 10
@@ -441,8 +441,6 @@ Partial Public Class frmMain
         End Select
     End Sub
     Private Sub Deschide()
-        Dim progressHandler As ProgressEventHandler
-
         ' Use OpenFileDialog to get a file name.
         If OpenDialog.ShowDialog(Me) = DialogResult.OK Then
             If LCase(Path.GetExtension(OpenDialog.FileName)) = ".tla" Then
@@ -450,11 +448,9 @@ Partial Public Class frmMain
                 tlaCodec.Password = "TLA_PASSWORD_PLACEHOLDER"
                 Dim inStream As New FileStream(OpenDialog.FileName, FileMode.Open)
                 If tlaCodec.IsValidFormat(inStream) Then
-                    Dim origAsync As Boolean = ImageView.Asynchronous
                     ImageView.Asynchronous = False
-                    Dim pos As Long = inStream.Seek(0, SeekOrigin.Begin)
-                    Dim tlaImage As AtalaImage = tlaCodec.Read(inStream, progressHandler)
-                    ImageView.Images.Replace(tlaImage)
+                    inStream.Seek(0, SeekOrigin.Begin)
+                    ImageView.Images.Replace(tlaCodec.Read(inStream, Nothing))
                     inStream.Close()
                 Else
                     ' A file the decoder does not recognise loads nothing, and the image shown stays.
