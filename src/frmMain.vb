@@ -391,8 +391,8 @@ Partial Public Class frmMain
         Me.byteDreapta = 10
         ' FormatPagina 0 means A4, any other value A3; OrientarePagina nonzero selects the
         ' landscape templates.
-        Me.FormatPagina = 0
-        Me.OrientarePagina = 0
+        Me.FormatPagina = enumFormatPagina.A4
+        Me.OrientarePagina = enumOrientarePagina.Portret
         Demo()
 
     End Sub

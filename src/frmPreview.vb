@@ -75,7 +75,7 @@ Public Class frmPreview
 
             Dim paperSize As System.Drawing.Printing.PaperSize = Nothing
 
-            If FormatPagina = 0 Then
+            If FormatPagina = enumFormatPagina.A4 Then
                 For Each paperSize In Me.PD.PrinterSettings.PaperSizes
                     If paperSize.PaperName = "A4" Then
                         PD.DefaultPageSettings.PaperSize = paperSize
@@ -91,7 +91,7 @@ Public Class frmPreview
                 Next paperSize
             End If
 
-            If (OrientarePagina = 0) Then
+            If (OrientarePagina = enumOrientarePagina.Portret) Then
                 PD.DefaultPageSettings.Landscape = False
             Else
                 PD.DefaultPageSettings.Landscape = True
